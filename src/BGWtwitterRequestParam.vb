@@ -1,0 +1,13 @@
+''' <summary>
+''' What a fetch button hands to BackgroundWorker1: the document the pages are merged into, and
+''' which timeline to request.
+''' </summary>
+Public Class BGWtwitterRequestParam
+    Public XmlDocument As Xml.XmlDocument
+    Public TwetterRequestParam As New TwetterRequestParam
+End Class
+
+Public Class TwetterRequestParam
+    ' "user_timeline" or "friends_timeline"
+    Public RequestUrl As String
+End Class
