@@ -129,8 +129,8 @@ Public Class Form1
         sResponse = Nothing
         nStatusCount = g_appSettings.GetStatusOnce
         ' Number of pages to request. For example, 3200 total at 200 per page gives 16 pages; 201
-        ' gives 1 from the rounding plus 1 for the remainder, so 2 pages.
-        nUrlLinkCount = Math.Round(g_appSettings.GetStatusTotal / nStatusCount)
+        ' gives 1 from the division plus 1 for the remainder, so 2 pages.
+        nUrlLinkCount = g_appSettings.GetStatusTotal \ nStatusCount
         If g_appSettings.GetStatusTotal Mod nStatusCount <> 0 Then
             nUrlLinkCount = nUrlLinkCount + 1
         End If
@@ -140,9 +140,9 @@ Public Class Form1
                 Case "user_timeline"
                     ' Values entered in TextBox4 are limited to letters and underscore, so the
                     ' user name goes into the URL as is.
-                    TargetUrl = String.Format("https://twitter.com/statuses/user_timeline/{0}.xml?count={1}&page={2}", g_appSettings.TargetUser, g_appSettings.GetStatusOnce, i)
+                    TargetUrl = String.Format("{0}/statuses/user_timeline/{1}.xml?count={2}&page={3}", g_appSettings.BaseUrl, g_appSettings.TargetUser, g_appSettings.GetStatusOnce, i)
                 Case "friends_timeline"
-                    TargetUrl = String.Format("https://twitter.com/statuses/friends_timeline.xml?count={0}&page={1}", g_appSettings.GetStatusOnce, i)
+                    TargetUrl = String.Format("{0}/statuses/friends_timeline.xml?count={1}&page={2}", g_appSettings.BaseUrl, g_appSettings.GetStatusOnce, i)
             End Select
 
             sResponse = GetTweet(TargetUrl)

@@ -7,6 +7,8 @@ Public Class Settings
     ' One page of the timeline; the API hands out at most 200 statuses a request.
     Public GetStatusOnce As Integer = 200
     Public XmlFileName_LastView As String = String.Empty
+    ' Where the statuses/... requests go; settings.xml can point it at a stand-in on this machine.
+    Public BaseUrl As String = "https://twitter.com"
     Public Credentials As New UserCredentials
 End Class
 

@@ -1,5 +1,3 @@
-Imports Xunit
-
 ' Form1 reads and writes relative to the working folder, so no two tests may run at once.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -10,6 +8,7 @@ Public Class FormTests
     Implements IDisposable
 
     Private ReadOnly previousFolder As String = System.IO.Directory.GetCurrentDirectory()
+    Private twitterApi As Net.HttpListener
 
     Public Sub New()
         Dim folder As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName())
@@ -18,6 +17,7 @@ Public Class FormTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        If twitterApi IsNot Nothing Then twitterApi.Close()
         System.IO.Directory.SetCurrentDirectory(previousFolder)
     End Sub
 
@@ -25,6 +25,58 @@ Public Class FormTests
         Dim form As New Form1
         form.Show()
         Return form
+    End Function
+
+    ''' <summary>
+    ''' Starts the Twitter API stand-in on a free loopback port and writes settings.xml pointing at it.
+    ''' </summary>
+    Private Sub UseTwitterApi(ByVal total As Integer, ByVal once As Integer)
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        twitterApi = Global.TwitterApi.TwitterApi.Start(port)
+        System.IO.File.WriteAllText("settings.xml", String.Format( _
+            "<Settings><TargetUser>alice</TargetUser><GetStatusTotal>{0}</GetStatusTotal><GetStatusOnce>{1}</GetStatusOnce><BaseUrl>http://127.0.0.1:{2}</BaseUrl></Settings>", _
+            total, once, port))
+    End Sub
+
+    ''' <summary>
+    ''' Runs Form1's DoWork on this thread, as BackgroundWorker1 does for a fetch button, and returns
+    ''' the merged document.
+    ''' </summary>
+    Private Shared Function Fetch(ByVal form As Form1, ByVal requestUrl As String) As Xml.XmlDocument
+        Dim param As New BGWtwitterRequestParam
+        param.XmlDocument = New Xml.XmlDocument
+        param.TwetterRequestParam.RequestUrl = requestUrl
+        Dim args As New System.ComponentModel.DoWorkEventArgs(param)
+        GetType(Form1).GetMethod("BackgroundWorker1_DoWork", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(form, New Object() {form.BackgroundWorker1, args})
+        Return CType(args.Result, BGWtwitterRequestParam).XmlDocument
+    End Function
+
+    ''' <summary>
+    ''' Runs action on this thread, closing each message box it opens; returns the strings those boxes held.
+    ''' </summary>
+    Private Shared Function CloseMessageBoxes(ByVal action As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim timer As New Timer
+        timer.Interval = 50
+        AddHandler timer.Tick, _
+            Sub()
+                For Each box As Form In Application.OpenForms.OfType(Of Form)().Where(Function(f) f.Modal).ToList()
+                    shown.AddRange(box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                        .Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) CStr(f.GetValue(box))))
+                    box.Close()
+                Next
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+        Return shown
     End Function
 
     <Fact>
@@ -78,5 +130,48 @@ Public Class FormTests
         Dim form As New Form1
         Assert.Equal(New DateTimeOffset(2007, 7, 5, 1, 46, 34, TimeSpan.Zero).LocalDateTime, form.GetDateTimeFromRFC822("Thu Jul 05 01:46:34 +0000 2007"))
         Assert.Throws(Of FormatException)(Function() form.GetDateTimeFromRFC822("2007/07/05 01:46:34"))
+    End Sub
+
+    <Fact>
+    Public Sub UserTimelineMergesEveryPageAndRoundsThePageCountUp()
+        ' 3 statuses at 2 a page take 2 pages: the 4 newest of alice's 5 statuses, newest first.
+        UseTwitterApi(3, 2)
+        Dim form As Form1 = StartForm()
+        Dim timeline As Xml.XmlDocument = Fetch(form, "user_timeline")
+        Assert.Equal({"5", "4", "3", "2"}, timeline.SelectNodes("/statuses/status/id").Cast(Of Xml.XmlNode)().Select(Function(n) n.InnerText))
+        Assert.Equal("100％のログ取得", form.Label5.Text)
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FriendsTimelineHoldsTheUsersAndFollowedUsersStatuses()
+        UseTwitterApi(10, 3)
+        Dim form As Form1 = StartForm()
+        form.TextBox7.Text = "alice"
+        form.TextBox8.Text = "alice_pw"
+        form.ValidateChildren()
+        Dim timeline As Xml.XmlDocument = Fetch(form, "friends_timeline")
+        Assert.Equal({"5", "7", "4", "3", "2", "6", "1"}, timeline.SelectNodes("/statuses/status/id").Cast(Of Xml.XmlNode)().Select(Function(n) n.InnerText))
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FetchErrorsShowTheirMessageAndLeaveTheDocumentEmpty()
+        UseTwitterApi(2, 2)
+        Dim form As Form1 = StartForm()
+        form.TextBox7.Text = "alice"
+        form.TextBox8.Text = "wrong"
+        form.TextBox4.Text = "nobody"
+        form.ValidateChildren()
+        Dim timeline As Xml.XmlDocument = Nothing
+
+        Dim shown As List(Of String) = CloseMessageBoxes(Sub() timeline = Fetch(form, "friends_timeline"))
+        Assert.Contains("認証エラー。ユーザ名、パスワードを確認してから再度実行してください。", shown)
+        Assert.False(timeline.HasChildNodes)
+
+        shown = CloseMessageBoxes(Sub() timeline = Fetch(form, "user_timeline"))
+        Assert.Contains("存在しないユーザかもしれません。またはその他のエラーです。", shown)
+        Assert.False(timeline.HasChildNodes)
+        form.Close()
     End Sub
 End Class
