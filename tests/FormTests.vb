@@ -79,6 +79,10 @@ Public Class FormTests
         Return shown
     End Function
 
+    Private Shared Function StatusIds(ByVal timeline As Xml.XmlDocument) As IEnumerable(Of String)
+        Return timeline.SelectNodes("/statuses/status/id").Cast(Of Xml.XmlNode)().Select(Function(n) n.InnerText)
+    End Function
+
     <Fact>
     Public Sub SettingsAreWrittenWithDefaultsAndKeepTheEncryptedPassword()
         Dim form As Form1 = StartForm()
@@ -138,7 +142,7 @@ Public Class FormTests
         UseTwitterApi(3, 2)
         Dim form As Form1 = StartForm()
         Dim timeline As Xml.XmlDocument = Fetch(form, "user_timeline")
-        Assert.Equal({"5", "4", "3", "2"}, timeline.SelectNodes("/statuses/status/id").Cast(Of Xml.XmlNode)().Select(Function(n) n.InnerText))
+        Assert.Equal({"5", "4", "3", "2"}, StatusIds(timeline))
         Assert.Equal("100％のログ取得", form.Label5.Text)
         form.Close()
     End Sub
@@ -151,7 +155,7 @@ Public Class FormTests
         form.TextBox8.Text = "alice_pw"
         form.ValidateChildren()
         Dim timeline As Xml.XmlDocument = Fetch(form, "friends_timeline")
-        Assert.Equal({"5", "7", "4", "3", "2", "6", "1"}, timeline.SelectNodes("/statuses/status/id").Cast(Of Xml.XmlNode)().Select(Function(n) n.InnerText))
+        Assert.Equal({"5", "7", "4", "3", "2", "6", "1"}, StatusIds(timeline))
         form.Close()
     End Sub
 
