@@ -32,7 +32,7 @@ Public Class Form1
 
             ' The password is kept decrypted in memory, so the settings tab shows and sends the
             ' plain value.
-            If g_appSettings.Credentials.Password IsNot String.Empty Then
+            If g_appSettings.Credentials.Password <> String.Empty Then
                 g_appSettings.Credentials.Password = DobonCrypt.DecryptString(g_appSettings.Credentials.Password, g_CryptKey)
             End If
             '読み込んだら不要なのでクローズ
@@ -77,7 +77,7 @@ Public Class Form1
 
         ' Encrypts the in-memory copy in place just before serializing, so only the encrypted form
         ' reaches the file.
-        If g_appSettings.Credentials.Password IsNot String.Empty Then
+        If g_appSettings.Credentials.Password <> String.Empty Then
             g_appSettings.Credentials.Password = DobonCrypt.EncryptString(g_appSettings.Credentials.Password, g_CryptKey)
         End If
         xs.Serialize(sw, g_appSettings)
@@ -183,9 +183,9 @@ Public Class Form1
     End Sub
     ' 結果を画面に反映したりする＾−＾
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        Dim BGWtwitterRequestParam As BGWtwitterRequestParam = e.Result
-        Dim allStatus As Xml.XmlDocument = BGWtwitterRequestParam.XmlDocument
-        ' Empty text means no page was ever merged into the document.
+        Dim BGWtwitterRequestParam As BGWtwitterRequestParam = If(e.Error Is Nothing, e.Result, Nothing)
+        Dim allStatus As Xml.XmlDocument = If(e.Error Is Nothing, BGWtwitterRequestParam.XmlDocument, New Xml.XmlDocument)
+        ' Empty text means DoWork failed or no page was ever merged into the document.
         If allStatus.InnerText = String.Empty Then
             Label5.Text = "ログ取得失敗"
             MessageBox.Show("ログ取得失敗")
@@ -267,8 +267,8 @@ Public Class Form1
                 ShowErrorMessage(CInt(res2.StatusCode))
             End If
             ' もしレスポンスがあればクローズしておく
-            If res IsNot Nothing Then
-                res.Close()
+            If ex.Response IsNot Nothing Then
+                ex.Response.Close()
             End If
             '例外が発生した時は、空文字を返す
             Return String.Empty

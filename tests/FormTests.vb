@@ -176,6 +176,31 @@ Public Class FormTests
         shown = CloseMessageBoxes(Sub() timeline = Fetch(form, "user_timeline"))
         Assert.Contains("存在しないユーザかもしれません。またはその他のエラーです。", shown)
         Assert.False(timeline.HasChildNodes)
+
+        ' A page that is not XML makes DoWork throw: clicking fetch then ends in the failure message
+        ' with the buttons enabled again.
+        Dim page As New Net.HttpListener
+        page.Prefixes.Add(twitterApi.Prefixes.First())
+        twitterApi.Close()
+        twitterApi = page
+        page.Start()
+        page.BeginGetContext( _
+            Sub(result)
+                Dim response As Net.HttpListenerResponse = page.EndGetContext(result).Response
+                Dim body As Byte() = Text.Encoding.UTF8.GetBytes("Twitter is over capacity.")
+                response.OutputStream.Write(body, 0, body.Length)
+                response.Close()
+            End Sub, Nothing)
+        shown = CloseMessageBoxes( _
+            Sub()
+                form.Button1.PerformClick()
+                Dim deadline As Date = Date.Now.AddSeconds(10)
+                While Not form.Button1.Enabled AndAlso Date.Now < deadline
+                    Application.DoEvents()
+                End While
+            End Sub)
+        Assert.Contains("ログ取得失敗", shown)
+        Assert.True(form.Button1.Enabled)
         form.Close()
     End Sub
 End Class
