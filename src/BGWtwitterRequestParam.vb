@@ -4,10 +4,10 @@
 ''' </summary>
 Public Class BGWtwitterRequestParam
     Public XmlDocument As Xml.XmlDocument
-    Public TwetterRequestParam As New TwetterRequestParam
+    Public TwitterRequestParam As New TwitterRequestParam
 End Class
 
-Public Class TwetterRequestParam
+Public Class TwitterRequestParam
     ' "user_timeline" or "friends_timeline"
     Public RequestUrl As String
 End Class

@@ -107,7 +107,7 @@ Public Class Form1
         BGWtwitterRequestParam.XmlDocument = oXmlDoc
         ' This string must match a Case in DoWork and RunWorkerCompleted; any other value yields
         ' no URL and no save path.
-        BGWtwitterRequestParam.TwetterRequestParam.RequestUrl = "user_timeline"
+        BGWtwitterRequestParam.TwitterRequestParam.RequestUrl = "user_timeline"
         ' 実際の処理を行うバックグラウンドワーカーをキック
         BackgroundWorker1.RunWorkerAsync(BGWtwitterRequestParam)
 
@@ -136,7 +136,7 @@ Public Class Form1
         End If
         For i = 1 To nUrlLinkCount Step 1
             TargetUrl = String.Empty
-            Select Case BGWtwitterRequestParam.TwetterRequestParam.RequestUrl
+            Select Case BGWtwitterRequestParam.TwitterRequestParam.RequestUrl
                 Case "user_timeline"
                     ' Values entered in TextBox4 are limited to letters and underscore, so the
                     ' user name goes into the URL as is.
@@ -192,18 +192,18 @@ Public Class Form1
         Else
             ' 保存先のディレクトリをつくる
             Dim path As String = "tmp.xmp"
-            Select Case BGWtwitterRequestParam.TwetterRequestParam.RequestUrl
+            Select Case BGWtwitterRequestParam.TwitterRequestParam.RequestUrl
                 Case "user_timeline"
                     ' The log is saved in a folder named after the request type, relative to the
                     ' working directory.
-                    path = BGWtwitterRequestParam.TwetterRequestParam.RequestUrl & "/" & TextBox6.Text
+                    path = BGWtwitterRequestParam.TwitterRequestParam.RequestUrl & "/" & TextBox6.Text
                     If System.IO.Directory.Exists(path) = False Then
-                        System.IO.Directory.CreateDirectory(BGWtwitterRequestParam.TwetterRequestParam.RequestUrl)
+                        System.IO.Directory.CreateDirectory(BGWtwitterRequestParam.TwitterRequestParam.RequestUrl)
                     End If
                 Case "friends_timeline"
-                    path = BGWtwitterRequestParam.TwetterRequestParam.RequestUrl & "/" & TextBox9.Text
+                    path = BGWtwitterRequestParam.TwitterRequestParam.RequestUrl & "/" & TextBox9.Text
                     If System.IO.Directory.Exists(path) = False Then
-                        System.IO.Directory.CreateDirectory(BGWtwitterRequestParam.TwetterRequestParam.RequestUrl)
+                        System.IO.Directory.CreateDirectory(BGWtwitterRequestParam.TwitterRequestParam.RequestUrl)
                     End If
             End Select
             allStatus.Save(path)
@@ -470,7 +470,7 @@ Public Class Form1
         Dim oXmlDoc As New Xml.XmlDocument
         Dim BGWtwitterRequestParam As New BGWtwitterRequestParam
         BGWtwitterRequestParam.XmlDocument = oXmlDoc
-        BGWtwitterRequestParam.TwetterRequestParam.RequestUrl = "friends_timeline"
+        BGWtwitterRequestParam.TwitterRequestParam.RequestUrl = "friends_timeline"
         ' 実際の処理を行うバックグラウンドワーカーをキック
         BackgroundWorker1.RunWorkerAsync(BGWtwitterRequestParam)
 

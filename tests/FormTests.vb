@@ -48,7 +48,7 @@ Public Class FormTests
     Private Shared Function Fetch(ByVal form As Form1, ByVal requestUrl As String) As Xml.XmlDocument
         Dim param As New BGWtwitterRequestParam
         param.XmlDocument = New Xml.XmlDocument
-        param.TwetterRequestParam.RequestUrl = requestUrl
+        param.TwitterRequestParam.RequestUrl = requestUrl
         Dim args As New System.ComponentModel.DoWorkEventArgs(param)
         GetType(Form1).GetMethod("BackgroundWorker1_DoWork", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
             .Invoke(form, New Object() {form.BackgroundWorker1, args})
